@@ -1,5 +1,4 @@
 Imports System.IO
-Imports RadNotifyIcon
 
 ' Drives MainForm through its events, with the Rad.dll stand-in reading the file named by RAD_STATUS.
 Public Class MainFormTests
