@@ -27,7 +27,7 @@ Public Class MainForm
         Timer1.Enabled = False
 
     End Sub
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         NotifyIcon1.Text = "Rad Service Information"
 
@@ -41,7 +41,7 @@ Public Class MainForm
         Me.Hide()
 
     End Sub
-    Private Sub ntfSystemInfo_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.DoubleClick
+    Private Sub NotifyIcon1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.DoubleClick
 
         NotifyIcon1.Visible = False
         ' Show re-runs CheckStatus, which turns the icon back on after a failed start or with no
