@@ -3,7 +3,7 @@ Imports System.Threading
 Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function GetStatusCode Lib "Rad.dll" Alias "GetStatusCode" (ByRef n As Integer) As Integer
+    Public Declare Function GetStatusCode Lib "Rad.dll" Alias "GetStatusCode" (ByRef port As Integer) As Integer
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New()
