@@ -1,5 +1,3 @@
-Imports System.Threading
-
 Public Class MainForm
     Inherits System.Windows.Forms.Form
 
