@@ -73,7 +73,7 @@ Public Class MainForm
     Private Sub CheckStatus()
 
         Dim port As Integer = 999
-        Dim units As Integer = 999
+        Dim units As Integer
         ' Returns the unit count and writes the port through the ByRef argument; both feed the
         ' branches below.
         units = GetStatusCode(port)
